@@ -261,7 +261,7 @@ L0:
 
 
         CheckSaveOnExit.Checked = CBool(GetSetting("Activity Indicator", SettingsSet, "CheckSaveOnExit", CStr(False)))
-        WhichKey = GetSetting("Activity Indicator", SettingsSet, "Saveonexit", "false")
+        WhichKey = GetSetting("Activity Indicator", SettingsSet, "WhichKey", "false")
 
         'Increment strings
         TextInc.Text = GetSetting("Activity Indicator", SettingsSet, "TextInc", "")

@@ -81,7 +81,7 @@ Partial Public Class HotSpotForm
     End Sub
 
     'watcher activities
-    Private Sub HotSpotFileSystemWatcher_Changed(ByVal sender As Object, ByVal e As FileSystemEventArgs) Handles HotSpotFileSystemWatcher.Changed
+    Private Sub HotSpotFileSystemWatcher_Changed(ByVal sender As Object, ByVal e As FileSystemEventArgs) Handles HotSpotFileSystemWatcher.Changed, HotSpotFileSystemWatcher.Created
         Select Case e.ChangeType
             Case Is = System.IO.WatcherChangeTypes.Created
                 LogChange("Create: " & e.FullPath)
@@ -148,6 +148,10 @@ Partial Public Class HotSpotForm
             ForceSaveLog()
             Reset()
         End If
+        ' This is split before the logging block and the timestamp, so the Smartie values below
+        ' get it for every event. For "Create: C:\a.txt", index 0 is "Create" and index 1 is
+        ' "C:\a.txt", because the path contains ":\" and not ": ".
+        tempsplit = (Split(s, ": ", , CompareMethod.Binary))
         If CheckEnableLog.Checked = True Then 'logging process
 
             'omfind
@@ -200,9 +204,6 @@ Partial Public Class HotSpotForm
             Else
 
                 OldLine = s
-                ' This is split before the timestamp is added. For "Create: C:\a.txt", index 0 is
-                ' "Create" and index 1 is "C:\a.txt", because the path contains ":\" and not ": ".
-                tempsplit = (Split(s, ": ", , CompareMethod.Binary))
 
                 If CheckTime.Checked = True Then
                     ' Adds a zero-padded prefix such as "09:05:03  Create: C:\a.txt".
@@ -233,10 +234,10 @@ Partial Public Class HotSpotForm
                 If LinesLogged >= TransactionsLimit Then
                     ' With auto-save, the log is written before it is cleared. Without it, the
                     ' lines are discarded.
-                    If CheckAutoSave.Checked = True And CheckLimitLog.Enabled = True Then
+                    If CheckAutoSave.Checked = True And CheckLimitLog.Checked = True Then
                         SaveLog("normal")
                         Reset()
-                    ElseIf CheckAutoSave.Checked = False And CheckLimitLog.Enabled = True Then
+                    ElseIf CheckAutoSave.Checked = False And CheckLimitLog.Checked = True Then
                         Reset()
                     End If
                 End If

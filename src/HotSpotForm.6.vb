@@ -357,7 +357,7 @@ Partial Public Class HotSpotForm
         Else
             ' Appends the held text before clearing it. Reversing these two steps would lose the
             ' held lines.
-            LogTextBox.Text = LogTextBox.Text & HoldTextBox.Text
+            LogTextBox.Text = LogTextBox.Text & If(LogTextBox.Text <> "" And HoldTextBox.Text <> "", Environment.NewLine, "") & HoldTextBox.Text
             ' Scrolls the log to its last line after the append.
             SendMessage(LogTextBox.Handle, WM_VSCROLL, SB_BOTTOM, 0)
 

@@ -34,7 +34,7 @@ Partial Public Class HotSpotForm
     End Sub
 
 
-    Private Sub CheckForNewVersionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckForNewVersionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckForNewVersionToolStripMenuItem.Click
         Dim client As New WebClient()
         client.DownloadFile("http://www.cmyip.com", Application.StartupPath & "\ip.txt")
     End Sub

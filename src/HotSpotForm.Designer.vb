@@ -1354,7 +1354,7 @@ Partial Class HotSpotForm
         '
         'Timer3
         '
-        Me.Timer3.Interval = 5000
+        Me.Timer3.Interval = 1000
         '
         'HotSpotForm
         '

@@ -1,0 +1,40 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FrmGuide1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LblText As System.Windows.Forms.Label
+    Friend WithEvents OKButton As System.Windows.Forms.Button
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.LblText = New System.Windows.Forms.Label
+        Me.OKButton = New System.Windows.Forms.Button
+        Me.SuspendLayout()
+        '
+        'LblText
+        '
+        Me.LblText.Location = New System.Drawing.Point(12, 12)
+        Me.LblText.Size = New System.Drawing.Size(360, 130)
+        Me.LblText.Text = "To run a second instance, start the program again with the name of a settings set as its argument, for example:" & vbCrLf & vbCrLf & "    ActivityIndicator.exe Settings2" & vbCrLf & vbCrLf & "Each name keeps its own settings (drive, filters, log options and so on). Without an argument the program uses the settings set Settings1."
+        '
+        'OKButton
+        '
+        Me.OKButton.Location = New System.Drawing.Point(297, 148)
+        Me.OKButton.Size = New System.Drawing.Size(75, 23)
+        Me.OKButton.Text = "OK"
+        '
+        'FrmGuide1
+        '
+        Me.AcceptButton = Me.OKButton
+        Me.ClientSize = New System.Drawing.Size(384, 183)
+        Me.Controls.Add(Me.LblText)
+        Me.Controls.Add(Me.OKButton)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "How to make a second instance"
+        Me.ResumeLayout(False)
+    End Sub
+
+End Class
