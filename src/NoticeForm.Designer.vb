@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class FrmGuide1
+Partial Class NoticeForm
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents LblText As System.Windows.Forms.Label
@@ -15,7 +15,6 @@ Partial Class FrmGuide1
         '
         Me.LblText.Location = New System.Drawing.Point(12, 12)
         Me.LblText.Size = New System.Drawing.Size(360, 130)
-        Me.LblText.Text = "To run a second instance, start the program again with the name of a settings set as its argument, for example:" & vbCrLf & vbCrLf & "    ActivityIndicator.exe Settings2" & vbCrLf & vbCrLf & "Each name keeps its own settings (drive, filters, log options and so on). Without an argument the program uses the settings set Settings1."
         '
         'OKButton
         '
@@ -23,7 +22,7 @@ Partial Class FrmGuide1
         Me.OKButton.Size = New System.Drawing.Size(75, 23)
         Me.OKButton.Text = "OK"
         '
-        'FrmGuide1
+        'NoticeForm
         '
         Me.AcceptButton = Me.OKButton
         Me.ClientSize = New System.Drawing.Size(384, 183)
@@ -33,7 +32,6 @@ Partial Class FrmGuide1
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "How to make a second instance"
         Me.ResumeLayout(False)
     End Sub
 
