@@ -143,9 +143,9 @@ L0:
     End Property
 
     Private Sub HotSpotForm_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' inLoad is set by FSInit. The first activation after that hides the window, then the flag
-        ' is cleared so later activations leave it alone.
-        If inLoad = True Then Me.Visible = False
+        ' inLoad is set by FSInit. With "Start in tray" checked, the first activation after that
+        ' hides the window, then the flag is cleared so later activations leave it alone.
+        If inLoad = True And CheckBox1.Checked = True Then Me.Visible = False
         inLoad = False
     End Sub
 

@@ -6,6 +6,7 @@ Public Class StartTests
     <Fact>
     Public Sub LoadAppliesTheStoredSettingsOfTheNamedSet()
         Dim Form As HotSpotForm = StartForm({"CheckTime", "True", "TextOmit", "tmp;log", "Response", "350"})
+        Raise(Form, "OnActivated", EventArgs.Empty)
         Assert.Equal(PassedCommand, SettingsSet)
         Assert.True(Form.Visible)
         Assert.True(Form.CheckTime.Checked)
