@@ -94,7 +94,8 @@ Public Module Helpers
         End Sub
 
         Public Overrides Function GetObject(ByVal Name As String, ByVal Culture As Globalization.CultureInfo) As Object
-            If Not TypeOf MyBase.GetObject(Name, Culture) Is Icon Then Return MyBase.GetObject(Name, Culture)
+            Dim Resource As Object = MyBase.GetObject(Name, Culture)
+            If Not TypeOf Resource Is Icon Then Return Resource
             If Not Names.Contains(Name) Then Names.Add(Name)
             Dim Pixels(16 * 16 * 4 + 63) As Byte
             For i As Integer = 0 To 255
