@@ -18,10 +18,12 @@ Partial Public Class HotSpotForm
 
 
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
-        ' This message is not passed to MyBase.WndProc, so default handling is skipped for it.
+        ' This message is not passed to MyBase.WndProc, so default handling is skipped for it. A
+        ' result of 1 lets the session end.
         If m.Msg = WM_QUERYENDSESSION Then
             inExit = True
             Me.Close()
+            m.Result = New IntPtr(1)
         Else
             MyBase.WndProc(m)
         End If
@@ -132,12 +134,12 @@ L0:
                     ' Timer1 is stopped on every failure path, not only for error 5.
                     Timer1.Enabled = False
                     MsgBox("The selected drive is not responding!" & vbCrLf & "Please check the drive availability and try again." & vbCrLf & vbCrLf & "1. If you drive letter selected represents a removable drive be sure that a medium is inserted." & vbCrLf & "2. If the drive letter selected represents an external disk please be sure that the disk is available." & vbCrLf & "3. Ensure that the drive is not used exclusively from any other software." & vbCrLf & " ", MsgBoxStyle.Critical, Application.ProductName & " - Error opening drive " & Seldrive)
-                    Resume Next
+                    Exit Property
                 End If
                 DriveError = True
                 Timer1.Enabled = False
                 MsgBox("Error number:" & Err.Number & "- Error description:" & Err.Description, MsgBoxStyle.Critical, Application.ProductName & "- Error selecting drive")
-                Resume Next
+                Exit Property
             End If
         End Set
     End Property

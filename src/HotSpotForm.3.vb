@@ -163,29 +163,29 @@ Partial Public Class HotSpotForm
                 TextOMar = Split(TextOmit.Text, ";", , CompareMethod.Binary)
                 Val = UBound(TextOMar)
                 For index = 0 To Val
-                    ' Each term adds its IndexOf result, and a term that is not found adds -1.
-                    ' With two terms, a match at 8 and a miss give 8 + (-1) = 7.
-                    OMfind += LCase(s).IndexOf(LCase(TextOMar(index)))
+                    ' The furthest match of any term is kept, and a term that is not found
+                    ' (-1) leaves it as it was.
+                    OMfind = Math.Max(OMfind, LCase(s).IndexOf(LCase(TextOMar(index))))
                 Next
             Else
                 OMfind = LCase(s).IndexOf(LCase(TextOmit.Text))
             End If
-            ' Only a sum greater than 0 drops the line.
+            ' Only a match after the start of the line drops it.
             If CheckOmit.Checked = True And OMfind > 0 Then
                 GoTo outsub
             End If
 
             'incfind
-            incfind = 0
+            incfind = -1
             If LCase(TextInc.Text).IndexOf(";") > 0 Then
                 Dim TextINCar As Object
                 Dim Val, index As Integer
                 TextINCar = Split(TextInc.Text, ";", , CompareMethod.Binary)
                 Val = UBound(TextINCar)
                 For index = 0 To Val
-                    ' Same summing as the omit filter. With two terms that both miss, the sum is
-                    ' -2 and the line is dropped.
-                    incfind += LCase(s).IndexOf(LCase(TextINCar(index)))
+                    ' As in the omit filter. Only when every term misses does it stay -1 and
+                    ' the line is dropped.
+                    incfind = Math.Max(incfind, LCase(s).IndexOf(LCase(TextINCar(index))))
                 Next
             Else
                 incfind = LCase(s).IndexOf(LCase(TextInc.Text))
@@ -452,9 +452,11 @@ outsub:
     End Sub
 
     Private Sub Button1_Click(sender As Object, ByVal e As EventArgs) Handles Button1.Click
-        ' TopMost is dropped first so the modal dialog cannot be covered by this form.
+        ' TopMost is dropped first so the modal dialog cannot be covered by this form, and put back
+        ' after it.
         TopMost = False
         My.Forms.Form1.ShowDialog()
+        TopMost = CheckOntop.Checked
     End Sub
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
@@ -463,17 +465,21 @@ outsub:
     End Sub
 
     ''' <summary>
-    ''' Returns False on any exception. An existing file at FullPath is overwritten.
+    ''' Returns False on any exception, whose message goes to ErrInfo. An existing file at FullPath
+    ''' is overwritten.
     ''' </summary>
     Public Function SaveTextToFile(ByVal strData As String,
                     ByVal FullPath As String,
-                    Optional ByVal ErrInfo As String = "") As Boolean
+                    Optional ByRef ErrInfo As String = "") As Boolean
         Dim bAns As Boolean = False
         Dim objReader As IO.StreamWriter
         Try
             objReader = New IO.StreamWriter(FullPath)
-            objReader.Write(strData)
-            objReader.Close()
+            Try
+                objReader.Write(strData)
+            Finally
+                objReader.Close()
+            End Try
             bAns = True
         Catch Ex As Exception
             ErrInfo = Ex.Message
@@ -523,11 +529,12 @@ reset_ab:
         If DriveError = False Then
             FSInit()
             Timer1.Enabled = True
-        ElseIf DriveError = True Then
+        ElseIf DriveError = True And OldSeldrive <> Seldrive Then
             Timer1.Enabled = False
             Seldrive = OldSeldrive
             ' Assigning the old text raises TextChanged again, so the previous drive is re-applied
-            ' through this same handler.
+            ' through this same handler. When the old drive fails too, the condition above ends the
+            ' retries.
             TextBox1.Text = OldSeldrive
             GoTo reset_ab
         End If

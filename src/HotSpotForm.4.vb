@@ -81,10 +81,14 @@ CheckBtn2:
     Public Sub ForceSaveLog()
         On Error Resume Next
         Dim aux As Object = LastSavedLOG
-        ' All errors are ignored here. The success text appears only if no step raised an error,
-        ' e.g. "C force saved log 140509.log".
-        SaveTextToFile(LogTextBox.Text, Application.StartupPath & "\" & Microsoft.VisualBasic.Left(Seldrive, 1) & " force saved log " & Format(Hour(Now), "00") & Format(Minute(Now), "00") & Format(Second(Now), "00") & ".log", "")
+        ' A file that can't be written leaves the last saved log as it was. Otherwise the success
+        ' text appears only if no step raised an error, e.g. "C force saved log 140509.log".
         LastSavedLOG = Application.StartupPath & "\" & Microsoft.VisualBasic.Left(Seldrive, 1) & " force saved log " & Format(Hour(Now), "00") & Format(Minute(Now), "00") & Format(Second(Now), "00") & ".log"
+        If SaveTextToFile(LogTextBox.Text, LastSavedLOG, "") = False Then
+            LastSavedLOG = aux
+            StatLblSave.Text = "            Save Failed"
+            Exit Sub
+        End If
         SaveSetting("Activity Indicator", SettingsSet, "LastSavedLog", LastSavedLOG)
         LinkLabel3.Visible = True
         If Err.Number = 0 Then
@@ -97,48 +101,49 @@ CheckBtn2:
     ''' </summary>
     Public Sub SaveLog(ByVal FName)
         On Error GoTo CheckSave
-        ' Keeps the previous path so a failed save can put the stored LastSavedLog setting back to
-        ' it.
+        ' Keeps the previous path so a failed save can put LastSavedLOG and its stored setting back
+        ' to it. ErrInfo gets the reason a write failed.
         Dim aux As Object = LastSavedLOG
+        Dim ErrInfo As String = ""
         If FName <> "exiting" Then
 
             ' With drive "C:\" at 14:05:09, the default scheme writes "C drive log saved at
             ' 140509.log" in the program folder.
             If LCase(TextSave.Text) = "default" Then
-                SaveTextToFile(LogTextBox.Text, Application.StartupPath & "\" & Microsoft.VisualBasic.Left(Seldrive, 1) & " drive log saved at " & Format(Hour(Now), "00") & Format(Minute(Now), "00") & Format(Second(Now), "00") & ".log", "")
                 LastSavedLOG = Application.StartupPath & "\" & Microsoft.VisualBasic.Left(Seldrive, 1) & " drive log saved at " & Format(Hour(Now), "00") & Format(Minute(Now), "00") & Format(Second(Now), "00") & ".log"
+                SaveTextToFile(LogTextBox.Text, LastSavedLOG, ErrInfo)
             Else
 
                 If LCase(TextSave.Text) = "time" Then
-                    SaveTextToFile(LogTextBox.Text, Application.StartupPath & "\" & Format(Hour(Now), "00") & Format(Minute(Now), "00") & Format(Second(Now), "00") & ".log", "")
                     LastSavedLOG = Application.StartupPath & "\" & Format(Hour(Now), "00") & Format(Minute(Now), "00") & Format(Second(Now), "00") & ".log"
+                    SaveTextToFile(LogTextBox.Text, LastSavedLOG, ErrInfo)
                 Else
 
                     If LCase(TextSave.Text) = "datetime" Then
                         ' At 14:05:09 the datetime scheme gives a name like "yyMMdd-140509.log",
                         ' with the current date first.
-                        SaveTextToFile(LogTextBox.Text, Application.StartupPath & "\" & Format(Now, "yyMMdd") & "-" & Format(Hour(Now), "00") & Format(Minute(Now), "00") & Format(Second(Now), "00") & ".log", "")
                         LastSavedLOG = Application.StartupPath & "\" & Format(Now, "yyMMdd") & "-" & Format(Hour(Now), "00") & Format(Minute(Now), "00") & Format(Second(Now), "00") & ".log"
+                        SaveTextToFile(LogTextBox.Text, LastSavedLOG, ErrInfo)
                     Else
 
                         ' Unlike the other keywords, "drive" is matched case-sensitively, so
                         ' "Drive" falls through to a custom file name. This name has no time part,
                         ' so every save replaces the same file.
                         If TextSave.Text = "drive" Then
-                            SaveTextToFile(LogTextBox.Text, Application.StartupPath & "\" & Microsoft.VisualBasic.Left(Seldrive, 1) & " drive.log", "")
                             LastSavedLOG = Application.StartupPath & "\" & Microsoft.VisualBasic.Left(Seldrive, 1) & " drive.log"
+                            SaveTextToFile(LogTextBox.Text, LastSavedLOG, ErrInfo)
                         Else
 
                             ' A blank or whitespace-only entry gets a timestamped name, never a
                             ' bare ".log".
                             If Trim(TextSave.Text) = "" Then
-                                SaveTextToFile(LogTextBox.Text, Application.StartupPath & "\" & Microsoft.VisualBasic.Left(Seldrive, 1) & " drive log - timestamp " & Format(Hour(Now), "00") & Format(Minute(Now), "00") & Format(Second(Now), "00") & ".log", "")
                                 LastSavedLOG = Application.StartupPath & "\" & Microsoft.VisualBasic.Left(Seldrive, 1) & " drive log - timestamp " & Format(Hour(Now), "00") & Format(Minute(Now), "00") & Format(Second(Now), "00") & ".log"
+                                SaveTextToFile(LogTextBox.Text, LastSavedLOG, ErrInfo)
                             Else
                                 ' Any other text is used as the file name as typed, with ".log"
                                 ' appended.
-                                SaveTextToFile(LogTextBox.Text, Application.StartupPath & "\" & TextSave.Text & ".log", "")
                                 LastSavedLOG = Application.StartupPath & "\" & TextSave.Text & ".log"
+                                SaveTextToFile(LogTextBox.Text, LastSavedLOG, ErrInfo)
                             End If
                         End If
                     End If
@@ -147,9 +152,10 @@ CheckBtn2:
         Else
 
             ' if program exiting, save in program directory
-            SaveTextToFile(LogTextBox.Text, Application.StartupPath & "\saved on program exit " & Format(Now, "yyMMdd") & "-" & Format(Hour(Now), "00") & Format(Minute(Now), "00") & Format(Second(Now), "00") & ".log", "")
             LastSavedLOG = Application.StartupPath & "\saved on program exit " & Format(Now, "yyMMdd") & "-" & Format(Hour(Now), "00") & Format(Minute(Now), "00") & Format(Second(Now), "00") & ".log"
+            SaveTextToFile(LogTextBox.Text, LastSavedLOG, ErrInfo)
         End If
+        If ErrInfo <> "" Then Err.Raise(75, , ErrInfo)
         ' Persists the path with SaveSetting so it is still available after a restart.
         SaveSetting("Activity Indicator", SettingsSet, "LastSavedLog", LastSavedLOG)
         LinkLabel3.Visible = True
@@ -159,9 +165,10 @@ CheckBtn2:
         Exit Sub
 CheckSave:
         MsgBox("Can't save the " & LastSavedLOG & vbCrLf & "Reason: " & Err.Description)
+        LastSavedLOG = aux
         SaveSetting("Activity Indicator", SettingsSet, "LastSavedLog", CStr(aux))
         StatLblSave.Text = "            Save Failed"
-        Resume Next
+        Exit Sub
     End Sub
 
 

@@ -205,8 +205,8 @@ Partial Public Class HotSpotForm
             Exit Sub
         End If
         ' Restores the previous key's light before WhichKey changes. Otherwise that light could be
-        ' left toggled.
-        GetKeysExit()
+        ' left toggled. With keyboard interaction off no light was toggled, so none is restored.
+        If InteractKeyboard = True Then GetKeysExit()
         If RadioButton1.Checked = True Then
             WhichKey = "caps"
         End If
@@ -218,7 +218,7 @@ Partial Public Class HotSpotForm
         If Starting = True Then
             Exit Sub
         End If
-        GetKeysExit()
+        If InteractKeyboard = True Then GetKeysExit()
         If RadioButton2.Checked = True Then
             WhichKey = "num"
         End If
@@ -229,7 +229,7 @@ Partial Public Class HotSpotForm
         If Starting = True Then
             Exit Sub
         End If
-        GetKeysExit()
+        If InteractKeyboard = True Then GetKeysExit()
         If RadioButton3.Checked = True Then
             WhichKey = "scroll"
         End If
@@ -344,9 +344,11 @@ Partial Public Class HotSpotForm
     End Sub
 
     Private Sub AboutToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem2.Click
-        ' Drops TopMost before the modal dialog so this form cannot cover the dialog.
+        ' Drops TopMost before the modal dialog so this form cannot cover the dialog, and puts it
+        ' back after it.
         Me.TopMost = 0
         Form1.ShowDialog()
+        Me.TopMost = CheckOntop.Checked
     End Sub
 
     Private Sub CheckHold_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckHold.CheckedChanged

@@ -26,6 +26,7 @@ Public Class DriveTests
         Dim Titles As List(Of String) = Answering(Sub() Form.TextBox1.Text = Watched & "/missing")
         Assert.Equal({"ActivityIndicator - Error opening drive " & Watched & "/missing"}, Titles)
         Assert.Equal(Watched, Form.HotSpotFileSystemWatcher.Path)
+        Assert.Equal({Watched, Watched}, {Form.TextBox1.Text, Form.Seldrive})
     End Sub
 
     <Fact>

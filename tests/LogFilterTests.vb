@@ -30,6 +30,8 @@ Public Class LogFilterTests
         Assert.Equal({"Create: /x/open.txt"}, Logged(Form, "Create: /x/secret.txt", "Create: /x/open.txt"))
         Form.TextOmit.Text = "zzz;secret"
         Assert.Equal({"Create: /x/open.txt", "Create: /y/open.txt"}, Logged(Form, "Create: /x/secret.txt", "Create: /y/open.txt"))
+        Form.TextOmit.Text = "/tmp;/var;/home;/opt;/srv;/usr;/etc;/mnt;/media;/run"
+        Assert.Equal(2, Logged(Form, "Create: /tmp/a").Length)
     End Sub
 
     <Fact>
@@ -38,6 +40,8 @@ Public Class LogFilterTests
         Assert.Equal({"Create: /x/keep.txt"}, Logged(Form, "Create: /x/other.txt", "Create: /x/keep.txt"))
         Form.TextInc.Text = "keep;also"
         Assert.Equal({"Create: /x/keep.txt", "Create: /y/also.txt"}, Logged(Form, "Create: /y/other.txt", "Create: /y/also.txt"))
+        Form.TextInc.Text = "create;rename"
+        Assert.Equal("Rename: /z", Logged(Form, "Rename: /z", "Delete: /z").Last())
     End Sub
 
     <Fact>

@@ -29,6 +29,15 @@ Public Class SaveTests
         Assert.False(Form.Button2.Enabled)
         Form.TabControl1.SelectedTab = Form.TabPage1
         Assert.True(Form.LinkLabel3.Visible)
+
+        ' A file that can't be written is reported, and the last saved log stays the one before.
+        Dim Saved As String = LastSavedLOG
+        Form.TextSave.Text = "missing/name"
+        Form.LogChange("Create: /two")
+        Dim Titles As List(Of String) = Answering(Sub() Form.Button2.PerformClick())
+        Assert.Single(Titles)
+        Assert.Equal("            Save Failed", Form.StatLblSave.Text)
+        Assert.Equal({Saved, Saved}, {LastSavedLOG, GetSetting("Activity Indicator", SettingsSet, "LastSavedLog")})
         File.Delete(LastSavedLOG)
     End Sub
 

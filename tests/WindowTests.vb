@@ -64,8 +64,10 @@ Public Class WindowTests
     Public Sub TheEndOfTheSessionExitsAndSaves()
         Dim Form As HotSpotForm = StartForm()
         Form.CheckTime.Checked = True
-        GetType(Form).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form, {Message.Create(Form.Handle, 17, IntPtr.Zero, IntPtr.Zero)})
+        Dim Query As Object() = {Message.Create(Form.Handle, 17, IntPtr.Zero, IntPtr.Zero)}
+        GetType(Form).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form, Query)
         Assert.True(Form.IsDisposed)
+        Assert.Equal(New IntPtr(1), CType(Query(0), Message).Result)
         Assert.Equal("True", GetSetting("Activity Indicator", SettingsSet, "CheckTime"))
     End Sub
 
