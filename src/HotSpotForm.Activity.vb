@@ -227,8 +227,8 @@ Partial Public Class HotSpotForm
                     End If
                     LogTextBox.AppendText(s)
                     LinesLogged = LinesLogged + 1
-                    ' 7 is SB_BOTTOM, which keeps the newest line in view.
-                    SendMessage(LogTextBox.Handle, WM_VSCROLL, 7, 0)
+                    ' Keeps the newest line in view.
+                    SendMessage(LogTextBox.Handle, WM_VSCROLL, SB_BOTTOM, 0)
                 End If
 
                 If LinesLogged >= TransactionsLimit Then
@@ -255,17 +255,17 @@ outsub:
         'interaction with os
         If InteractKeyboard = True Then
             If WhichKey = "caps" Then
-                ' 20 is VK_CAPITAL. Flag 1 presses the key and flag 3 (extended key plus key up)
-                ' releases it, so each pair toggles the light once.
-                keybd_event(20, 20, 1, 0)
-                keybd_event(20, 20, 3, 0)
+                ' The first event presses the key and the second, with KEYEVENTF_KEYUP, releases it,
+                ' so each pair toggles the light once.
+                keybd_event(VK_CAPSLOCK, 20, KEYEVENTF_EXTENDEDKEY, 0)
+                keybd_event(VK_CAPSLOCK, 20, KEYEVENTF_EXTENDEDKEY Or KEYEVENTF_KEYUP, 0)
             ElseIf WhichKey = "num" Then
-                keybd_event(144, 20, 1, 0)
-                keybd_event(144, 20, 3, 0)
+                keybd_event(VK_NUMLOCK, 20, KEYEVENTF_EXTENDEDKEY, 0)
+                keybd_event(VK_NUMLOCK, 20, KEYEVENTF_EXTENDEDKEY Or KEYEVENTF_KEYUP, 0)
             Else
-                ' Any WhichKey other than "caps" or "num" flashes Scroll Lock (145).
-                keybd_event(145, 20, 1, 0)
-                keybd_event(145, 20, 3, 0)
+                ' Any WhichKey other than "caps" or "num" flashes Scroll Lock.
+                keybd_event(VK_SCROLL, 20, KEYEVENTF_EXTENDEDKEY, 0)
+                keybd_event(VK_SCROLL, 20, KEYEVENTF_EXTENDEDKEY Or KEYEVENTF_KEYUP, 0)
             End If
         Else
         End If
@@ -361,24 +361,24 @@ outsub:
                 Dim Caps As Object
                 ' GetKeyState returns exactly 1 when the key is toggled on and not held. Only then
                 ' is it toggled back, so a light that is already off stays off.
-                Caps = GetKeyState(20)
+                Caps = GetKeyState(VK_CAPSLOCK)
                 If Caps = 1 Then
-                    keybd_event(20, 20, 1, 0)
-                    keybd_event(20, 20, 3, 0)
+                    keybd_event(VK_CAPSLOCK, 20, KEYEVENTF_EXTENDEDKEY, 0)
+                    keybd_event(VK_CAPSLOCK, 20, KEYEVENTF_EXTENDEDKEY Or KEYEVENTF_KEYUP, 0)
                 End If
             ElseIf WhichKey = "num" Then
                 Dim num As Object
-                num = GetKeyState(144)
+                num = GetKeyState(VK_NUMLOCK)
                 If num = 1 Then
-                    keybd_event(144, 20, 1, 0)
-                    keybd_event(144, 20, 3, 0)
+                    keybd_event(VK_NUMLOCK, 20, KEYEVENTF_EXTENDEDKEY, 0)
+                    keybd_event(VK_NUMLOCK, 20, KEYEVENTF_EXTENDEDKEY Or KEYEVENTF_KEYUP, 0)
                 End If
             Else
                 Dim Scroll As Object
-                Scroll = GetKeyState(145)
+                Scroll = GetKeyState(VK_SCROLL)
                 If Scroll = 1 Then
-                    keybd_event(145, 20, 1, 0)
-                    keybd_event(145, 20, 3, 0)
+                    keybd_event(VK_SCROLL, 20, KEYEVENTF_EXTENDEDKEY, 0)
+                    keybd_event(VK_SCROLL, 20, KEYEVENTF_EXTENDEDKEY Or KEYEVENTF_KEYUP, 0)
                 End If
             End If
         Else
@@ -426,14 +426,14 @@ outsub:
 
         'check toggle keys
         If WhichKey = "caps" Then
-            NumLockI = GetKeyState(144)
-            ScrollI = GetKeyState(145)
+            NumLockI = GetKeyState(VK_NUMLOCK)
+            ScrollI = GetKeyState(VK_SCROLL)
         ElseIf WhichKey = "scroll" Then
-            CapsLockI = GetKeyState(20)
-            NumLockI = GetKeyState(144)
+            CapsLockI = GetKeyState(VK_CAPSLOCK)
+            NumLockI = GetKeyState(VK_NUMLOCK)
         ElseIf WhichKey = "num" Then
-            CapsLockI = GetKeyState(20)
-            ScrollI = GetKeyState(145)
+            CapsLockI = GetKeyState(VK_CAPSLOCK)
+            ScrollI = GetKeyState(VK_SCROLL)
         Else
             JustGetKeys()
         End If

@@ -248,15 +248,15 @@ Partial Public Class HotSpotForm
         If CapsLockI = 1 And WhichKey = "caps" Then
             ' A down event followed by an up event is one full press. Without the key-up event the
             ' key would stay logically held.
-            keybd_event(VK_CAPSLOCK, &H14, KEYEVENTF_EXTENDEDKEY Or 0, 0)
+            keybd_event(VK_CAPSLOCK, &H14, KEYEVENTF_EXTENDEDKEY, 0)
             keybd_event(VK_CAPSLOCK, &H14, KEYEVENTF_EXTENDEDKEY Or KEYEVENTF_KEYUP, 0)
         End If
         If NumLockI = 1 And WhichKey = "num" Then
-            keybd_event(VK_NUMLOCK, &H14, KEYEVENTF_EXTENDEDKEY Or 0, 0)
+            keybd_event(VK_NUMLOCK, &H14, KEYEVENTF_EXTENDEDKEY, 0)
             keybd_event(VK_NUMLOCK, &H14, KEYEVENTF_EXTENDEDKEY Or KEYEVENTF_KEYUP, 0)
         End If
         If ScrollI = 1 And WhichKey = "scroll" Then
-            keybd_event(VK_SCROLL, &H14, KEYEVENTF_EXTENDEDKEY Or 0, 0)
+            keybd_event(VK_SCROLL, &H14, KEYEVENTF_EXTENDEDKEY, 0)
             keybd_event(VK_SCROLL, &H14, KEYEVENTF_EXTENDEDKEY Or KEYEVENTF_KEYUP, 0)
         End If
 
@@ -271,15 +271,15 @@ Partial Public Class HotSpotForm
         NumLockII = GetKeyState(VK_NUMLOCK)
         ScrollII = GetKeyState(VK_SCROLL)
         If CapsLockI <> CapsLockII Then
-            keybd_event(VK_CAPSLOCK, &H14, KEYEVENTF_EXTENDEDKEY Or 0, 0)
+            keybd_event(VK_CAPSLOCK, &H14, KEYEVENTF_EXTENDEDKEY, 0)
             keybd_event(VK_CAPSLOCK, &H14, KEYEVENTF_EXTENDEDKEY Or KEYEVENTF_KEYUP, 0)
         End If
         If NumLockI <> NumLockII Then
-            keybd_event(VK_NUMLOCK, &H14, KEYEVENTF_EXTENDEDKEY Or 0, 0)
+            keybd_event(VK_NUMLOCK, &H14, KEYEVENTF_EXTENDEDKEY, 0)
             keybd_event(VK_NUMLOCK, &H14, KEYEVENTF_EXTENDEDKEY Or KEYEVENTF_KEYUP, 0)
         End If
         If ScrollI <> ScrollII Then
-            keybd_event(VK_SCROLL, &H14, KEYEVENTF_EXTENDEDKEY Or 0, 0)
+            keybd_event(VK_SCROLL, &H14, KEYEVENTF_EXTENDEDKEY, 0)
             keybd_event(VK_SCROLL, &H14, KEYEVENTF_EXTENDEDKEY Or KEYEVENTF_KEYUP, 0)
         End If
     End Sub
