@@ -21,8 +21,8 @@ Partial Public Class HotSpotForm
         Else
             ' Geometry is stored only in the normal window state, so maximized or minimized bounds
             ' never become the restored size.
-            If WindowState = (FormWindowState.Maximized) Then
-            ElseIf WindowState = (FormWindowState.Minimized) Then
+            If WindowState = FormWindowState.Maximized Then
+            ElseIf WindowState = FormWindowState.Minimized Then
             Else
                 SaveSetting("Activity Indicator", SettingsSet, "Height", Height)
                 SaveSetting("Activity Indicator", SettingsSet, "Width", Width)
@@ -132,7 +132,7 @@ Partial Public Class HotSpotForm
         LogClear()
         DataVisited()
         LinesLogged = 0
-        StatLbl3.Text = ("   Logged activities: " & LinesLogged)
+        StatLbl3.Text = "   Logged activities: " & LinesLogged
     End Sub
 
     ''' <summary>
@@ -151,7 +151,7 @@ Partial Public Class HotSpotForm
         ' This is split before the logging block and the timestamp, so the Smartie values below
         ' get it for every event. For "Create: C:\a.txt", index 0 is "Create" and index 1 is
         ' "C:\a.txt", because the path contains ":\" and not ": ".
-        tempsplit = (Split(s, ": ", , CompareMethod.Binary))
+        tempsplit = Split(s, ": ", , CompareMethod.Binary)
         If CheckEnableLog.Checked = True Then 'logging process
 
             'omfind
@@ -342,7 +342,7 @@ outsub:
             StatLbl3.ForeColor = Color.Red
             StatLbl1.Text = "Indicating and logging"
             StatLbl2.Text = "drive: " & Seldrive
-            StatLbl3.Text = ("   Logged activities: " & LinesLogged)
+            StatLbl3.Text = "   Logged activities: " & LinesLogged
         Else
             NotifyIcon1.Text = "Indicating drive: " & Seldrive
             StatLbl1.ForeColor = Color.CadetBlue
@@ -358,25 +358,19 @@ outsub:
         'interact with os
         If InteractKeyboard = True Then
             If WhichKey = "caps" Then
-                Dim Caps As Object
                 ' GetKeyState returns exactly 1 when the key is toggled on and not held. Only then
                 ' is it toggled back, so a light that is already off stays off.
-                Caps = GetKeyState(VK_CAPSLOCK)
-                If Caps = 1 Then
+                If GetKeyState(VK_CAPSLOCK) = 1 Then
                     keybd_event(VK_CAPSLOCK, 20, KEYEVENTF_EXTENDEDKEY, 0)
                     keybd_event(VK_CAPSLOCK, 20, KEYEVENTF_EXTENDEDKEY Or KEYEVENTF_KEYUP, 0)
                 End If
             ElseIf WhichKey = "num" Then
-                Dim num As Object
-                num = GetKeyState(VK_NUMLOCK)
-                If num = 1 Then
+                If GetKeyState(VK_NUMLOCK) = 1 Then
                     keybd_event(VK_NUMLOCK, 20, KEYEVENTF_EXTENDEDKEY, 0)
                     keybd_event(VK_NUMLOCK, 20, KEYEVENTF_EXTENDEDKEY Or KEYEVENTF_KEYUP, 0)
                 End If
             Else
-                Dim Scroll As Object
-                Scroll = GetKeyState(VK_SCROLL)
-                If Scroll = 1 Then
+                If GetKeyState(VK_SCROLL) = 1 Then
                     keybd_event(VK_SCROLL, 20, KEYEVENTF_EXTENDEDKEY, 0)
                     keybd_event(VK_SCROLL, 20, KEYEVENTF_EXTENDEDKEY Or KEYEVENTF_KEYUP, 0)
                 End If
@@ -391,19 +385,16 @@ outsub:
     Sub GetDrives()
         ComboBox1.Items.Clear()
         Dim Drive1 As String
-        Dim DriveAr = ListAllDrives()
-        Dim strDriveName As String
-        For Each Drive1 In DriveAr
-            strDriveName = Drive1.ToString()
+        For Each Drive1 In ListAllDrives()
             ' Only removable (2) and fixed (3) drives are listed, and removable ones only when
             ' CheckRemovable is set.
-            Select Case GetDriveType(strDriveName)
+            Select Case GetDriveType(Drive1)
                 Case Is = 2 'removable
                     If CheckRemovable.Checked = True Then
-                        ComboBox1.Items.Add(Drive1.ToString())
+                        ComboBox1.Items.Add(Drive1)
                     End If
                 Case Is = 3 'fixed
-                    ComboBox1.Items.Add(Drive1.ToString())
+                    ComboBox1.Items.Add(Drive1)
                 Case Is = 4 'remote
                 Case Is = 5 'virtual
                 Case Is = 6 'unknown
@@ -510,7 +501,7 @@ reset_ab:
             StatLbl3.ForeColor = Color.Red
             StatLbl1.Text = "Indicating and logging"
             StatLbl2.Text = "drive: " & Seldrive
-            StatLbl3.Text = ("   Logged activities: " & LinesLogged)
+            StatLbl3.Text = "   Logged activities: " & LinesLogged
         Else
             NotifyIcon1.Text = "Indicating drive: " & Seldrive
             StatLbl1.ForeColor = Color.CadetBlue

@@ -30,7 +30,7 @@ Partial Public Class HotSpotForm
         ProgressBar1.Maximum = TotalSpace
         ProgressBar1.Value = UsedSpace
         ' Unlike PercentUsage, this keeps three decimals, e.g. 1 used of 3 shows "33.333 %".
-        Lblprc.Text = Math.Round((UsedSpace / TotalSpace * 100), 3) & " %"
+        Lblprc.Text = Math.Round(UsedSpace / TotalSpace * 100, 3) & " %"
     End Sub
 
 

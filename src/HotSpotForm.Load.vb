@@ -108,8 +108,7 @@ Partial Public Class HotSpotForm
     End Function
     Public Function ListAllDrives() As String()
         ' Each entry is a root such as "C:\".
-        Dim sDrives() As String = Directory.GetLogicalDrives()
-        Return sDrives
+        Return Directory.GetLogicalDrives()
     End Function
     Public Property Path As String
         Get
@@ -185,7 +184,7 @@ L0:
 
 
         ' LogExtreme is read from the shared "Smartie" section, not from the current settings set.
-        LogExtreme = (GetSetting("Activity Indicator", "Smartie", "LogExtreme", 0))
+        LogExtreme = GetSetting("Activity Indicator", "Smartie", "LogExtreme", 0)
         LastExtremeState = (LogExtreme <> 0)
         If LogExtreme = 1 Then
             CheckBox3.Checked = True

@@ -21,7 +21,7 @@ Partial Public Class HotSpotForm
             StatLbl3.ForeColor = Color.Red
             StatLbl1.Text = "Indicating and logging"
             StatLbl2.Text = "drive: " & Seldrive
-            StatLbl3.Text = "   Logged activities: " & CStr(LinesLogged)
+            StatLbl3.Text = "   Logged activities: " & LinesLogged
             CheckHold.Visible = True
             CheckLimitLog.Enabled = True
             CheckAutoSave.Enabled = True

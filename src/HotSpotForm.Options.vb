@@ -346,7 +346,7 @@ Partial Public Class HotSpotForm
     Private Sub AboutToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem2.Click
         ' Drops TopMost before the modal dialog so this form cannot cover the dialog, and puts it
         ' back after it.
-        Me.TopMost = 0
+        Me.TopMost = False
         Form1.ShowDialog()
         Me.TopMost = CheckOntop.Checked
     End Sub
@@ -355,7 +355,7 @@ Partial Public Class HotSpotForm
         ' While the hold is on, Timer3 counts MaxHoldTime down and releases the hold at zero.
         If CheckHold.Checked = True Then
             Timer3.Enabled = True
-            StatLblSave.Text = "unholding log in " & CStr(MaxHoldTime) & " secs"
+            StatLblSave.Text = "unholding log in " & MaxHoldTime & " secs"
         Else
             ' Appends the held text before clearing it. Reversing these two steps would lose the
             ' held lines.
@@ -376,7 +376,7 @@ Partial Public Class HotSpotForm
     Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
         If MaxHoldTime > 0 Then
             MaxHoldTime = MaxHoldTime - 1
-            StatLblSave.Text = "unholding log in " & CStr(MaxHoldTime) & " secs"
+            StatLblSave.Text = "unholding log in " & MaxHoldTime & " secs"
         Else
             ' Unchecking fires CheckHold_CheckedChanged, which flushes the held text and blanks
             ' the label. The label is set after this line so "log is free" is not overwritten.
@@ -413,10 +413,10 @@ Partial Public Class HotSpotForm
         ' During startup with CheckBox1 checked, TopMost is not changed by this handler.
         If Starting = True And CheckBox1.Checked = True Then Exit Sub
         If CheckOntop.Checked = True Then
-            Me.TopMost = 1
+            Me.TopMost = True
             StayOnTopToolStripMenuItem.Checked = True
         Else
-            Me.TopMost = 0
+            Me.TopMost = False
             StayOnTopToolStripMenuItem.Checked = False
         End If
 
@@ -456,11 +456,11 @@ Partial Public Class HotSpotForm
         ' Setting CheckOntop here also runs CheckOntop_CheckedChanged, which applies the same
         ' TopMost value.
         If StayOnTopToolStripMenuItem.Checked = False Then
-            Me.TopMost = 1
+            Me.TopMost = True
             CheckOntop.Checked = True
             StayOnTopToolStripMenuItem.Checked = True
         Else
-            Me.TopMost = 0
+            Me.TopMost = False
             CheckOntop.Checked = False
             StayOnTopToolStripMenuItem.Checked = False
         End If
