@@ -437,7 +437,7 @@ outsub:
         NotifyIcon1.Visible = True
     End Sub
 
-    Private Sub TextBox1_GotFocus(sender As Object, ByVal e As EventArgs)
+    Private Sub TextBox1_GotFocus(sender As Object, ByVal e As EventArgs) Handles TextBox1.GotFocus
         ' Redirects focus so the drive is chosen from the list rather than typed.
         ComboBox1.Focus()
     End Sub
@@ -463,13 +463,13 @@ outsub:
                     ByVal FullPath As String,
                     Optional ByRef ErrInfo As String = "") As Boolean
         Dim bAns As Boolean = False
-        Dim objReader As IO.StreamWriter
+        Dim objWriter As IO.StreamWriter
         Try
-            objReader = New IO.StreamWriter(FullPath)
+            objWriter = New IO.StreamWriter(FullPath)
             Try
-                objReader.Write(strData)
+                objWriter.Write(strData)
             Finally
-                objReader.Close()
+                objWriter.Close()
             End Try
             bAns = True
         Catch Ex As Exception
@@ -482,10 +482,6 @@ outsub:
         TextBox1.Text = ComboBox1.Text
         ' Clears the log so it does not mix entries from the previous drive.
         LogClear()
-    End Sub
-
-    Private Sub TextBox1_GotFocus1(sender As Object, ByVal e As EventArgs) Handles TextBox1.GotFocus
-        ComboBox1.Focus()
     End Sub
 
     Private Sub TextBox1_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TextBox1.TextChanged

@@ -44,7 +44,7 @@ Partial Class HotSpotForm
 	Friend WithEvents TextInc As System.Windows.Forms.TextBox
 	Friend WithEvents CheckInc As System.Windows.Forms.CheckBox
 	Friend WithEvents LinkLabel5 As System.Windows.Forms.LinkLabel
-	Friend WithEvents HowToMakeASecongInstanceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents HowToMakeASecondInstanceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
 	Friend WithEvents TmrSpace As System.Windows.Forms.Timer
 	Friend WithEvents Label12 As System.Windows.Forms.Label

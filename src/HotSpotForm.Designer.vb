@@ -110,7 +110,7 @@ Partial Class HotSpotForm
         Me.SaveLogToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
         Me.ClearLogToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
         Me.HelpToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
-        Me.HowToMakeASecongInstanceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.HowToMakeASecondInstanceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.AboutToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItem4 = New System.Windows.Forms.ToolStripSeparator
         Me.GoToWebSiteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -1229,17 +1229,17 @@ Partial Class HotSpotForm
         '
         'HelpToolStripMenuItem1
         '
-        Me.HelpToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HowToMakeASecongInstanceToolStripMenuItem, Me.AboutToolStripMenuItem2, Me.ToolStripMenuItem4, Me.GoToWebSiteToolStripMenuItem, Me.CheckForNewVersionToolStripMenuItem})
+        Me.HelpToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HowToMakeASecondInstanceToolStripMenuItem, Me.AboutToolStripMenuItem2, Me.ToolStripMenuItem4, Me.GoToWebSiteToolStripMenuItem, Me.CheckForNewVersionToolStripMenuItem})
         Me.HelpToolStripMenuItem1.Name = "HelpToolStripMenuItem1"
         Me.HelpToolStripMenuItem1.Size = New System.Drawing.Size(44, 20)
         Me.HelpToolStripMenuItem1.Text = "Help"
         '
-        'HowToMakeASecongInstanceToolStripMenuItem
+        'HowToMakeASecondInstanceToolStripMenuItem
         '
-        Me.HowToMakeASecongInstanceToolStripMenuItem.Image = Global.ActivityIndicator.My.Resources.Resources.info
-        Me.HowToMakeASecongInstanceToolStripMenuItem.Name = "HowToMakeASecongInstanceToolStripMenuItem"
-        Me.HowToMakeASecongInstanceToolStripMenuItem.Size = New System.Drawing.Size(242, 22)
-        Me.HowToMakeASecongInstanceToolStripMenuItem.Text = "How to make a second instance"
+        Me.HowToMakeASecondInstanceToolStripMenuItem.Image = Global.ActivityIndicator.My.Resources.Resources.info
+        Me.HowToMakeASecondInstanceToolStripMenuItem.Name = "HowToMakeASecondInstanceToolStripMenuItem"
+        Me.HowToMakeASecondInstanceToolStripMenuItem.Size = New System.Drawing.Size(242, 22)
+        Me.HowToMakeASecondInstanceToolStripMenuItem.Text = "How to make a second instance"
         '
         'AboutToolStripMenuItem2
         '

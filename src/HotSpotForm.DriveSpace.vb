@@ -56,7 +56,7 @@ Partial Public Class HotSpotForm
     End Sub
 
 
-    Private Sub st_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExtraInd.Click
+    Private Sub ExtraInd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExtraInd.Click
         TabControl1.SelectedTab = TabPage1
     End Sub
 

@@ -476,7 +476,7 @@ Partial Public Class HotSpotForm
         Kill(Application.StartupPath & "\*.log")
     End Sub
 
-    Private Sub HowToMakeASecongInstanceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HowToMakeASecongInstanceToolStripMenuItem.Click
+    Private Sub HowToMakeASecondInstanceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HowToMakeASecondInstanceToolStripMenuItem.Click
         FrmGuide1.ShowDialog()
     End Sub
 

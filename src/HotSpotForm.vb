@@ -116,7 +116,7 @@ Partial Public Class HotSpotForm
     ''' For lock keys, the low-order bit of the result is the toggle state, so (GetKeyState(key) And
     ''' 1) = 1 means the lock is on. A negative result means the key is held down at that moment.
     ''' </summary>
-    Declare Function GetKeyState Lib "user32" (ByVal ByValnVirtKey As Int32) As Int32
+    Declare Function GetKeyState Lib "user32" (ByVal nVirtKey As Int32) As Int32
     Public CapsLockI, NumLockI, ScrollI, InsertI As Integer
     Public CapsLockII, NumLockII, ScrollII As Integer
 #End Region

@@ -85,7 +85,7 @@ Public Class WindowTests
     <Fact>
     Public Sub HelpTellsHowToMakeASecondInstance()
         Dim Form As HotSpotForm = StartForm()
-        Assert.Equal({"How to make a second instance"}, Answering(Sub() Form.HowToMakeASecongInstanceToolStripMenuItem.PerformClick()))
+        Assert.Equal({"How to make a second instance"}, Answering(Sub() Form.HowToMakeASecondInstanceToolStripMenuItem.PerformClick()))
     End Sub
 
     <Fact>
