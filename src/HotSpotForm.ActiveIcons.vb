@@ -1,6 +1,3 @@
-Imports System.IO.Ports
-Imports System.IO.BinaryWriter
-Imports System.Convert
 Partial Public Class HotSpotForm
     Inherits System.Windows.Forms.Form
 

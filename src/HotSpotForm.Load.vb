@@ -10,9 +10,6 @@ Imports System.Drawing
 Imports System.Windows.Forms
 Imports System.Diagnostics
 
-Imports IWshRuntimeLibrary
-
-
 Partial Public Class HotSpotForm
     Inherits System.Windows.Forms.Form
 
@@ -233,7 +230,7 @@ L0:
         'Drive unavailability Management
         CheckRemovable.Checked = CBool(GetSetting("Activity Indicator", SettingsSet, "CheckRemovable", CStr(True)))
 
-        'Time in the log file
+        'Splash screen
         CheckSplash.Checked = CBool(GetSetting("Activity Indicator", SettingsSet, "CheckSplash", CStr(True)))
 
         'Enable/diable logging

@@ -3,9 +3,6 @@ Imports ActivityIndicator.Module1
 Partial Public Class HotSpotForm
     Inherits System.Windows.Forms.Form
 
-#Region "LOGGER OBJECTS"
-#End Region
-
 #Region "LOGGING"
 
     Private Sub CheckEnableLog_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckEnableLog.CheckedChanged

@@ -3,7 +3,6 @@ Imports Microsoft.Win32
 Imports System.Drawing.Drawing2D
 Imports System.Threading
 Imports System.IO
-Imports System.Net.WebRequestMethods
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class HotSpotForm
@@ -160,9 +159,7 @@ Partial Public Class HotSpotForm
     Private Const SB_BOTTOM As Integer = 7
 #End Region
 
-#Region "Replaced VarType"
     Public TransactionsLimit As Decimal
-#End Region
 
     Public UpperLimit As Decimal = 200001
     Dim _Path As String
